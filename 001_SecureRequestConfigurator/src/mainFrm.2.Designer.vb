@@ -1,0 +1,65 @@
+Partial Class mainFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GB_genereal As System.Windows.Forms.GroupBox
+    Friend WithEvents tab_export As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents LV_Rules As System.Windows.Forms.ListView
+    Friend WithEvents cl_Find As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cl_replaceWith As System.Windows.Forms.ColumnHeader
+    Friend WithEvents GB_ruleConfig As System.Windows.Forms.GroupBox
+    Friend WithEvents pnl_RuleVars As System.Windows.Forms.Panel
+    Friend WithEvents pnl_Replace As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txt_find As System.Windows.Forms.TextBox
+    Friend WithEvents txt_replace As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents ruleType_BanPattern As System.Windows.Forms.RadioButton
+    Friend WithEvents ruleType_BanKey As System.Windows.Forms.RadioButton
+    Friend WithEvents ruleType_Replace As System.Windows.Forms.RadioButton
+    Friend WithEvents pnl_BanValue As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txt_banValue As System.Windows.Forms.TextBox
+    Friend WithEvents pnl_banPattern As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txt_banPattern As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents cl_type As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents add_rule As System.Windows.Forms.ToolStripButton
+    Friend WithEvents del_rule As System.Windows.Forms.ToolStripButton
+    Friend WithEvents dia_openGlobalAsa As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents selectRootFolder As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents LV_aspFiles As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txt_webroot As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel11 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel12 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel13 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents RB_useCODE As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_useSSI As System.Windows.Forms.RadioButton
+    Friend WithEvents lbl_ssiOptionDesc As System.Windows.Forms.Label
+    Friend WithEvents TableLayoutPanel14 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents LV_licenses As System.Windows.Forms.ListView
+    Friend WithEvents TableLayoutPanel15 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txt_key3 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_key2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txt_key1 As System.Windows.Forms.TextBox
+
+End Class
