@@ -85,6 +85,7 @@ Partial Public Class mainFrm
     ''' Builds the rule XML from LV_Rules. When called off the UI thread, it re-runs itself on the
     ''' UI thread through Invoke and returns that result.
     ''' </summary>
+    Private Delegate Function genereateRuleXmlDlg() As String
     Private Function genereateRuleXml() As String
         If LV_Rules.InvokeRequired Then
             Dim d As New genereateRuleXmlDlg(AddressOf genereateRuleXml)

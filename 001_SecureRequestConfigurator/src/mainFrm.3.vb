@@ -123,6 +123,7 @@ Partial Public Class mainFrm
         settingsXml.Save(Application.StartupPath & "\Settings.xml")
     End Sub
     Private Sub del_rule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles del_rule.Click
+        LV_Rules.Items.Remove(selectedRule)
         Me.saveXml()
     End Sub
 
@@ -253,6 +254,7 @@ Partial Public Class mainFrm
 #Region "File Scan"
 
 
+    Private Delegate Sub findAspFilesAndHeadersDlg(ByVal rootPath As String)
     Private Sub findAspFilesAndHeaders(ByVal rootPath As String)
         ' When called from another thread, the scan is marshalled to the UI thread before the list
         ' is touched.
@@ -324,8 +326,9 @@ Partial Public Class mainFrm
             Next
         End If
     End Sub
+    Private Const secureIncludeLine As String = "<!-- #include virtual =""/SecureRequest.inc"" -->"
     Private Function checkIfFileHasHeader(ByVal filePath As String) As Boolean
-        Dim expectedStr As String = "<!-- #include virtual =""/SecureRequest.inc"" -->"
+        Dim expectedStr As String = secureIncludeLine
         Dim existingFile As String = String.Empty
         Dim sReader As StreamReader
         sReader = File.OpenText(filePath)
@@ -348,7 +351,7 @@ Partial Public Class mainFrm
         Dim test As String = genereateAspCode()
     End Sub
     Private Sub insertTag(ByRef currFile, ByVal tag, ByVal startIndex, ByVal filePath)
-        currFile = currFile.Substring(0, startIndex) & tag & currFile.Substring(startIndex - 1)
+        currFile = currFile.Substring(0, startIndex) & tag & currFile.Substring(startIndex)
 
         Dim orgFileEncoding As System.Text.Encoding = System.Text.Encoding.Default
         If (File.GetAttributes(filePath) And FileAttributes.ReadOnly) = FileAttributes.ReadOnly Then
@@ -657,6 +660,25 @@ Partial Public Class mainFrm
         If LV_aspFiles.SelectedItems.Count > 0 Then
             Dim currItem As ListViewItem = LV_aspFiles.SelectedItems(0)
             Process.Start("notepad.exe", currItem.Tag)
+        End If
+    End Sub
+
+    Private Sub BrowseFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseFolderToolStripMenuItem.Click
+        If LV_aspFiles.SelectedItems.Count > 0 Then
+            Dim currItem As ListViewItem = LV_aspFiles.SelectedItems(0)
+            ' /select, opens the folder that holds the file, with the file selected.
+            Process.Start("explorer.exe", "/select,""" & currItem.Tag & """")
+        End If
+    End Sub
+
+    Private Sub CheckEncodingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckEncodingToolStripMenuItem.Click
+        If LV_aspFiles.SelectedItems.Count > 0 Then
+            Dim currItem As ListViewItem = LV_aspFiles.SelectedItems(0)
+            ' CurrentEncoding holds what the reader detected only after the first read.
+            Dim sReader As StreamReader = File.OpenText(currItem.Tag)
+            sReader.ReadToEnd()
+            MsgBox(currItem.Text & " is encoded as " & sReader.CurrentEncoding.EncodingName)
+            sReader.Close()
         End If
     End Sub
 
