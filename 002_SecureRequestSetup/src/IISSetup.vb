@@ -149,17 +149,14 @@ Public Class IISSetup
 
 
         ''' <summary>
-        ''' This always uses the derived "secured_" sibling and ignores any value set on
-        ''' securedPath. It returns an empty string when localPath does not exist. Cancelling a
-        ''' dialog raises an exception.
+        ''' Copies into securedPath: the folder chosen on the secured-path page, else the derived
+        ''' "secured_" sibling. It returns an empty string when localPath does not exist. Cancelling
+        ''' a dialog raises an exception.
         ''' </summary>
         Public Function copyWebsite() As String
-            Dim di As DirectoryInfo
-            Dim sp As String = Path.GetFileName(Me.localPath)
             Dim targetPath As String = String.Empty
             If (Directory.Exists(Me.localPath)) Then
-                di = Directory.GetParent(Me.localPath)
-                targetPath = di.FullName + "\secured_" + (sp)
+                targetPath = Me.securedPath
                 My.Computer.FileSystem.CopyDirectory(Me.localPath, targetPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
             End If
             Return targetPath

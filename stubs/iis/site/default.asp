@@ -1,0 +1,4 @@
+<%@ LANGUAGE="VBSCRIPT" %>
+<%
+Response.Write "Files live in stubs/iis/site"
+%>
