@@ -81,11 +81,11 @@ Partial Public Class mainFrm
         lbl_ssiOptionDesc.Text = "This setting applies to how the webpages will be alterd. If you choose ""Use a headerfile (SSI)"" - each page will include a webpage that secures it. If you choose ""Use code on each page"" - then every page you choose to secure will be injected with the code directly."
     End Sub
 
+    Private Delegate Function genereateRuleXmlDlg() As String
     ''' <summary>
     ''' Builds the rule XML from LV_Rules. When called off the UI thread, it re-runs itself on the
     ''' UI thread through Invoke and returns that result.
     ''' </summary>
-    Private Delegate Function genereateRuleXmlDlg() As String
     Private Function genereateRuleXml() As String
         If LV_Rules.InvokeRequired Then
             Dim d As New genereateRuleXmlDlg(AddressOf genereateRuleXml)
