@@ -49,6 +49,10 @@ Partial Public Class mainFrm
                     File.AppendAllText(rootPath & "\SecureRequest.inc", "<%" & vbCrLf & _form.genereateAspCode() & vbCrLf & "%>" & vbCrLf)
                 End If
 
+                Dim tag As String = secureIncludeLine & vbCrLf
+                If _form._dontUseSSI Then
+                    tag = _form.genereateIncFileText(False)
+                End If
                 Dim checkedFiles As List(Of String) = getCheckedFiles()
                 For Each fileNode As XmlElement In fileXml.SelectNodes("//FILE")
                     Dim filePath As String = fileNode.Attributes("path").Value
@@ -58,10 +62,6 @@ Partial Public Class mainFrm
                         ElseIf fileNode.SelectNodes("./INCLUDES[@path='" & rootPath.ToLower & "\securerequest.inc'] | ./CODE_SECURE").Count > 0 Then
                             report(filePath, "Already secured", resultStatus.noActionRequired)
                         Else
-                            Dim tag As String = secureIncludeLine & vbCrLf
-                            If _form._dontUseSSI Then
-                                tag = _form.genereateIncFileText(False)
-                            End If
                             ' The protection goes first, after a leading <%@ ... %> directive and its
                             ' line break if the page has one.
                             Dim currFile As String = File.ReadAllText(filePath)
