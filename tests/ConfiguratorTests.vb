@@ -233,6 +233,19 @@ Public Class ConfiguratorTests
     End Sub
 
     <Fact>
+    Public Sub Save_TwiceInOneRun_AfterClosingTheFirstDialog_SecuresBothPages()
+        File.WriteAllText(Path.Combine(root, "plain.asp"), "<html></html>")
+        start()
+        row("default.asp").Checked = True
+        save().OK_Button.PerformClick()
+        row("plain.asp").Checked = True
+        Dim status As dlg_status = save()
+
+        Assert.Equal("Secured", statusOf(status, "plain.asp").SubItems(1).Text)
+        Assert.Equal({"True", "True"}, {row("default.asp").SubItems(1).Text, row("plain.asp").SubItems(1).Text})
+    End Sub
+
+    <Fact>
     Public Sub SelectAll_ChecksTheUnsecuredPagesButNotIncludedOnes()
         File.WriteAllText(Path.Combine(root, "part.asp"), "<p></p>")
         File.WriteAllText(Path.Combine(root, "page.asp"), "<!--#INCLUDE FILE=""part.asp""-->")

@@ -20,6 +20,10 @@ Partial Public Class mainFrm
         ''' expects.
         ''' </summary>
         Public Event fileStatus(ByVal filename As String, ByVal msg As String, ByVal status As resultStatus)
+        ''' <summary>
+        ''' Raised on the UI thread too: the handlers of status dialogs closed after an earlier save
+        ''' are still attached, and only there can they run without a window handle.
+        ''' </summary>
         Public Event Work_Complete()
 
         Private _form As mainFrm
@@ -82,7 +86,15 @@ Partial Public Class mainFrm
             Catch ex As Exception
                 MsgBox(ex.ToString)
             End Try
-            RaiseEvent Work_Complete()
+            complete()
+        End Sub
+
+        Private Sub complete()
+            If _form.InvokeRequired Then
+                _form.Invoke(New MethodInvoker(AddressOf complete))
+            Else
+                RaiseEvent Work_Complete()
+            End If
         End Sub
 
         Private Delegate Function getCheckedFilesDlg() As List(Of String)
