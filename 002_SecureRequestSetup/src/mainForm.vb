@@ -53,9 +53,11 @@ Public Class mainForm
             Dim secureReqDesc As RegistryKey = ClassesRoot.OpenSubKey("CLSID\\{2DB574A8-203A-48E6-A75B-A38E60DBD09F}", False)
             ' InprocServer32's default value holds the path of the registered DLL. An empty value
             ' leaves comName empty, and the update is skipped.
-            If Not secureReqDesc.OpenSubKey("InprocServer32") Is Nothing Then
-                comName = CStr(secureReqDesc.OpenSubKey("InprocServer32").GetValue(String.Empty, String.Empty))
-            End If
+            Using inprocServer As RegistryKey = secureReqDesc.OpenSubKey("InprocServer32")
+                If Not inprocServer Is Nothing Then
+                    comName = CStr(inprocServer.GetValue(String.Empty, String.Empty))
+                End If
+            End Using
             secureReqDesc.Close()
             ' comName = String.Empty = False is true only for a non-empty path.
             If comName = String.Empty = False AndAlso IO.File.Exists(comName) = True Then
