@@ -13,6 +13,9 @@ Public Class SetupTests
     Private site As String = Path.Combine(folder, "Site One")
     Private metabase As String = Path.Combine(folder, "metabase.xml")
     Private Const moduleKey As String = "CLSID\{2DB574A8-203A-48E6-A75B-A38E60DBD09F}"
+    Private installed As String = Path.Combine(folder, "SecureRequest.dll")
+    Private newerModule As String = GetType(System.Resources.Extensions.DeserializingResourceReader).Assembly.Location
+    Private systemRoot As String = tempFolder()
 
     Public Sub New()
         Directory.CreateDirectory(site)
@@ -52,14 +55,15 @@ Public Class SetupTests
         Return form.pnl_page.Controls(0)
     End Function
 
-    <Fact>
-    Public Sub Start_OffersTheNewerModuleAndInstallsIt()
-        ' Any two assemblies with rising file versions stand for the installed and the packaged module.
-        Dim installed As String = Path.Combine(folder, "SecureRequest.dll")
+    ''' <summary>
+    ''' Registers an older module and opens mainForm in a folder that holds a newer
+    ''' SecureRequest.dll; the message boxes get the answers given, and check sees the open form.
+    ''' Any two assemblies with rising file versions stand for the installed and the packaged module.
+    ''' </summary>
+    Private Sub startWithOlderModule(ByVal check As Action(Of mainForm, List(Of String)), ByVal ParamArray buttons() As String)
         File.Copy(GetType(IISSetup).Assembly.Location, installed)
         Dim package As String = Path.Combine(tempFolder(), "SecureRequest.dll")
-        File.Copy(GetType(System.Resources.Extensions.DeserializingResourceReader).Assembly.Location, package)
-        Dim systemRoot As String = tempFolder()
+        File.Copy(newerModule, package)
         Environment.SetEnvironmentVariable("SystemRoot", systemRoot)
         ' Closing the key writes it to Mono's registry store, where the program reads it.
         Using moduleEntry As RegistryKey = Registry.ClassesRoot.CreateSubKey(moduleKey & "\InprocServer32")
@@ -68,19 +72,33 @@ Public Class SetupTests
         Dim startFolder As String = Environment.CurrentDirectory
         Environment.CurrentDirectory = Path.GetDirectoryName(package)
         Try
-            Using answers As New MsgBoxAnswers("Yes"), form As New mainForm
+            Using answers As New MsgBoxAnswers(buttons), form As New mainForm
                 form.Show()
-                Assert.StartsWith("You are currently running an older version", answers.Texts.Single())
+                check(form, answers.Texts)
             End Using
         Finally
             Environment.CurrentDirectory = startFolder
             Registry.ClassesRoot.DeleteSubKeyTree(moduleKey)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Start_OffersTheNewerModuleAndInstallsIt()
+        startWithOlderModule(Sub(form, texts) Assert.StartsWith("You are currently running an older version", texts.Single()), "Yes")
 
         Assert.False(File.Exists(installed))
-        Assert.Equal(File.ReadAllBytes(package), File.ReadAllBytes(Path.Combine(systemRoot, "SecureRequest.dll")))
+        Assert.Equal(File.ReadAllBytes(newerModule), File.ReadAllBytes(Path.Combine(systemRoot, "SecureRequest.dll")))
         pumpUntil(Function() stubCalls().Length = 1)
         Assert.Matches("^regsvr32 .*SecureRequest.dll /s$", stubCalls().Single())
+    End Sub
+
+    <Fact>
+    Public Sub Start_WhenTheUpdateFailsAfterStoppingIIS_StartsIISAgain()
+        ' A module already in SystemRoot makes the copy fail, first and after stopping IIS.
+        File.WriteAllText(Path.Combine(systemRoot, "SecureRequest.dll"), "in use")
+        startWithOlderModule(Sub(form, texts) Assert.StartsWith("In order to update the module", texts(1)), "Yes", "Yes")
+
+        Assert.Equal({"iisreset /stop", "iisreset /start"}, stubCalls())
     End Sub
 
     <Fact>

@@ -94,12 +94,15 @@ Public Class mainForm
                                 If MsgBox("In order to update the module, the IIS server (web server) has to stop... is it ok to stop it? (it will start as soon as the old module has been replaced)", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                     ' IIS is stopped and waited on, up to 60 seconds, before the
                                     ' locked file is deleted. It is started again after
-                                    ' registering.
+                                    ' registering, or after a step that fails.
                                     Process.Start("iisreset", "/stop").WaitForExit("60000")
-                                    IO.File.Delete(comName)
-                                    IO.File.Copy(Environment.CurrentDirectory & "\SecureRequest.dll", Environment.GetEnvironmentVariable("SystemRoot") & "\SecureRequest.dll")
-                                    Process.Start("regsvr32", """" & Environment.GetEnvironmentVariable("SystemRoot") & "\SecureRequest.dll"" /s")
-                                    Process.Start("iisreset", "/start").WaitForExit("60000")
+                                    Try
+                                        IO.File.Delete(comName)
+                                        IO.File.Copy(Environment.CurrentDirectory & "\SecureRequest.dll", Environment.GetEnvironmentVariable("SystemRoot") & "\SecureRequest.dll")
+                                        Process.Start("regsvr32", """" & Environment.GetEnvironmentVariable("SystemRoot") & "\SecureRequest.dll"" /s")
+                                    Finally
+                                        Process.Start("iisreset", "/start").WaitForExit("60000")
+                                    End Try
                                 End If
                             End Try
                         End If
