@@ -93,10 +93,13 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub Start_WhenTheUpdateFailsAfterStoppingIIS_StartsIISAgain()
+    Public Sub Start_WhenTheUpdateFailsAfterStoppingIIS_StartsIISAgain_AndOpensTheWizard()
         ' A module already in SystemRoot makes the copy fail, first and after stopping IIS.
         File.WriteAllText(Path.Combine(systemRoot, "SecureRequest.dll"), "in use")
-        startWithOlderModule(Sub(form, texts) Assert.StartsWith("In order to update the module", texts(1)), "Yes", "Yes")
+        startWithOlderModule(Sub(form, texts)
+                                 Assert.StartsWith("In order to update the module", texts(1))
+                                 Assert.IsType(Of page_welcome)(page(form))
+                             End Sub, "Yes", "Yes")
 
         Assert.Equal({"iisreset /stop", "iisreset /start"}, stubCalls())
     End Sub

@@ -134,8 +134,12 @@ Public Class mainForm
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The installed module is checked and offered an update before any wizard page
-            ' appears.
-            checkCurrentInstalledCom()
+            ' appears. A failing check or update is shown, and the wizard still opens.
+            Try
+                checkCurrentInstalledCom()
+            Catch ex As Exception
+                MsgBox(ex.ToString)
+            End Try
             _pages.welcomePage = New page_welcome
             AddHandler _pages.welcomePage.BtnClicked, AddressOf onWelcomePageBtnClick
             ' The welcome page drives itself through BtnClicked, so the navigation buttons stay
