@@ -156,6 +156,8 @@ Public Class SetupTests
             Assert.Equal("Close", form.btn_next.Text)
             form.btn_next.PerformClick()
             Assert.False(form.Visible)
+            ' Application.Exit leaves a quit message that would end the next test's message box.
+            Application.DoEvents()
             Assert.Equal(2, answers.Texts.Count)
         End Using
     End Sub
@@ -195,5 +197,16 @@ Public Class SetupTests
         sites(1).setPort("8082")
         Assert.Equal({"10.0.0.1:8082:", ":8082:intra"}, values("//Key[@Name='2']/Property[@Name='ServerBindings']"))
         Assert.Equal("http://intra:8082", sites(1).url)
+    End Sub
+
+    <Fact>
+    Public Sub Build_WhenTheSiteCannotBeCloned_ShowsWhy_AndAddsNoSite()
+        Dim missing As New IISSetup.WebsiteItem With {.ID = "9", .ADSIPath = "IIS://localhost/W3SVC/9", .Name = "Gone"}
+        Using answers As New MsgBoxAnswers()
+            Assert.Null(IISSetup.createWebsite("secured_Gone", folder, "9", missing))
+            Assert.StartsWith("Failed in CreateSite", answers.Texts.Single())
+        End Using
+
+        Assert.Equal({"Default Web Site", "Intranet"}, New IISSetup().getWebsites.Select(Function(s) s.Name))
     End Sub
 End Class

@@ -257,11 +257,13 @@ Public Class IISSetup
             End If
         Catch ex As System.Runtime.InteropServices.COMException
             MsgBox("Failed in CreateSite with the following COM exception: " & vbCrLf & vbCrLf & ex.ToString)
+            Return Nothing
         Catch ex As Exception
             MsgBox("Failed in CreateSite with the following exception: " & vbCrLf & vbCrLf & ex.ToString)
+            Return Nothing
         End Try
-        ' A WebsiteItem is built and added even when creation failed or was skipped after the
-        ' message, so the returned ID may not exist in the metabase.
+        ' A failed creation returns Nothing after the message. A WebsiteItem is still built and
+        ' added when creation was skipped, so the returned ID may not exist in the metabase.
         Dim newSite As WebsiteItem = New WebsiteItem()
         newSite.ID = siteId
         newSite.ADSIPath = "IIS://localhost/W3SVC/" + siteId

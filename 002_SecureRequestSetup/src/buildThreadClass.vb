@@ -28,6 +28,8 @@ Public Class buildThreadClass
             End If
 
             Dim securedWebsite As IISSetup.WebsiteItem = IISSetup.createWebsite("secured_" & selectedWebsite.Name, securedPath, selectedWebsite.ID, selectedWebsite)
+            ' createWebsite has shown why the site could not be created.
+            If securedWebsite Is Nothing Then Exit Sub
             securedWebsite.setPort(testPort)
             securedWebsite.start()
             ownerForm.setSecuredSite(securedWebsite)
