@@ -147,6 +147,11 @@ Public Class SetupTests
             Assert.Equal({"explorer.exe http://localhost:8081/", "explorer.exe " & target}, stubCalls().OrderBy(Function(line) line.Length))
 
             form.btn_next.PerformClick()
+            Assert.IsType(Of page_makeTheSwitch)(page(form))
+            form.btn_previous.PerformClick()
+            Assert.Same(verify, page(form))
+            Assert.Equal({True, False}, {form.btn_next.Enabled, form.btn_previous.Enabled})
+            form.btn_next.PerformClick()
             Dim switchPage As page_makeTheSwitch = page(form)
             Assert.Equal({"Default Web Site", "secured_Default Web Site"}, {switchPage.CHB_1.CheckedItems(0), switchPage.CHB_2.CheckedItems(0)})
             form.btn_next.PerformClick()

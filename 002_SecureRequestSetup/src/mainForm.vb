@@ -385,9 +385,10 @@ Public Class mainForm
         Else
             btn_next.Visible = True
             btn_previous.Visible = True
-            btn_previous.Enabled = True
+            ' As in nextPage, the verify page reached after the build has no way back.
+            btn_previous.Enabled = currentStep <> setupSteps.OpenExplorer
         End If
-        If currentStep = System.Enum.GetValues(GetType(setupSteps)).Length Or currentStep = setupSteps.OpenExplorer Then
+        If currentStep = System.Enum.GetValues(GetType(setupSteps)).Length Or currentStep = setupSteps.CopyConfigureIIS Then
             btn_next.Enabled = False
         Else
             btn_next.Enabled = True
