@@ -100,9 +100,9 @@ Public Class page_makeTheSwitch
         If e.NewValue = 1 Then
             Dim NewSelect = e.Index
             If c Is CHB_1 Then
-                orginalWebsite = currentWebsitesAs(c.SelectedIndex)
+                orginalWebsite = currentWebsitesAs(NewSelect)
             Else
-                securedWebsite = currentWebsitesAs(c.SelectedIndex)
+                securedWebsite = currentWebsitesAs(NewSelect)
             End If
         End If
 
