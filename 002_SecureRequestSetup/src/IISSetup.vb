@@ -16,38 +16,39 @@ Public Class IISSetup
             Get
                 Dim tcpPort, tcpHost, templength As String
                 Dim siteUrl As String = "http://"
-                Dim objRoot As DirectoryEntry = New DirectoryEntry(Me.ADSIPath)
-                Dim serverBindings As PropertyValueCollection = objRoot.Properties("ServerBindings")
-                If TypeOf serverBindings.Value Is Array Then
-                    templength = String.Empty
-                    tcpHost = String.Empty
-                    tcpPort = String.Empty
-                    Dim list() As Object = serverBindings.Value
-                    For i As Integer = 0 To UBound(list)
-                        Dim strs() As String = list(i).Split(":")
-                        tcpHost = strs(0)
-                        tcpPort = strs(1)
-                        templength = strs(2)
-                        If (templength <> String.Empty) Then
-                            Exit For
+                Using objRoot As DirectoryEntry = New DirectoryEntry(Me.ADSIPath)
+                    Dim serverBindings As PropertyValueCollection = objRoot.Properties("ServerBindings")
+                    If TypeOf serverBindings.Value Is Array Then
+                        templength = String.Empty
+                        tcpHost = String.Empty
+                        tcpPort = String.Empty
+                        Dim list() As Object = serverBindings.Value
+                        For i As Integer = 0 To UBound(list)
+                            Dim strs() As String = list(i).Split(":")
+                            tcpHost = strs(0)
+                            tcpPort = strs(1)
+                            templength = strs(2)
+                            If (templength <> String.Empty) Then
+                                Exit For
+                            End If
+                        Next
+                        If (templength = String.Empty) Then
+                            templength = "localhost"
                         End If
-                    Next
-                    If (templength = String.Empty) Then
-                        templength = "localhost"
-                    End If
 
-                    siteUrl += templength + ":" + tcpPort
-                ElseIf TypeOf serverBindings.Value Is String Then
-                    Dim strs() As String = serverBindings.Value.Split(":")
-                    Dim blah1 As String = strs(0)
-                    Dim blah2 As String = strs(1)
-                    Dim blah3 As String = strs(2)
-                    If (blah3 = String.Empty) Then
-                        blah3 = "localhost"
+                        siteUrl += templength + ":" + tcpPort
+                    ElseIf TypeOf serverBindings.Value Is String Then
+                        Dim strs() As String = serverBindings.Value.Split(":")
+                        Dim blah1 As String = strs(0)
+                        Dim blah2 As String = strs(1)
+                        Dim blah3 As String = strs(2)
+                        If (blah3 = String.Empty) Then
+                            blah3 = "localhost"
+                        End If
+                        ' Unlike the array case, this result ends with "/".
+                        siteUrl += blah3 + ":" + blah2 + "/"
                     End If
-                    ' Unlike the array case, this result ends with "/".
-                    siteUrl += blah3 + ":" + blah2 + "/"
-                End If
+                End Using
                 Return siteUrl
             End Get
         End Property
@@ -163,36 +164,37 @@ Public Class IISSetup
         End Function
 
         Public Function setPort(ByVal portNr As String) As Boolean
-            Dim objRoot As DirectoryEntry = New DirectoryEntry(Me.ADSIPath)
+            Using objRoot As DirectoryEntry = New DirectoryEntry(Me.ADSIPath)
 
-            Dim serverBindings As PropertyValueCollection = objRoot.Properties("ServerBindings")
-            Dim tcpPort, tcpHost, templength As String
-            If TypeOf serverBindings.Value Is Array Then
-                Dim list() As Object = serverBindings.Value
-                For i As Integer = 0 To UBound(list)
-                    Dim strs() As String = list(i).Split(":")
-                    tcpHost = strs(0)
-                    tcpPort = strs(1)
-                    templength = strs(2)
-                    tcpPort = portNr
-                    ' Every binding gets the new port and keeps its IP and host header, so
-                    ' ":80:site" with "8080" becomes ":8080:site". portNr is not validated.
-                    list(i) = tcpHost + ":" + tcpPort + ":" + templength
-                Next
-                objRoot.Properties("ServerBindings").Value = list
-            ElseIf TypeOf serverBindings.Value Is String Then
-                Dim strs() As String = serverBindings.Value.Split(":")
-                Dim blah1 As String = strs(0)
-                Dim blah2 As String = strs(1)
-                Dim blah3 As String = strs(2)
-                blah2 = portNr
-                objRoot.Properties("ServerBindings").Value = blah1 + ":" + blah2 + ":" + blah3
-            Else
-                MsgBox("is else")
-            End If
-            ' Nothing is written to the metabase until this runs, and it runs even when the else
-            ' branch was taken. The method returns True whenever no exception is thrown.
-            objRoot.CommitChanges()
+                Dim serverBindings As PropertyValueCollection = objRoot.Properties("ServerBindings")
+                Dim tcpPort, tcpHost, templength As String
+                If TypeOf serverBindings.Value Is Array Then
+                    Dim list() As Object = serverBindings.Value
+                    For i As Integer = 0 To UBound(list)
+                        Dim strs() As String = list(i).Split(":")
+                        tcpHost = strs(0)
+                        tcpPort = strs(1)
+                        templength = strs(2)
+                        tcpPort = portNr
+                        ' Every binding gets the new port and keeps its IP and host header, so
+                        ' ":80:site" with "8080" becomes ":8080:site". portNr is not validated.
+                        list(i) = tcpHost + ":" + tcpPort + ":" + templength
+                    Next
+                    objRoot.Properties("ServerBindings").Value = list
+                ElseIf TypeOf serverBindings.Value Is String Then
+                    Dim strs() As String = serverBindings.Value.Split(":")
+                    Dim blah1 As String = strs(0)
+                    Dim blah2 As String = strs(1)
+                    Dim blah3 As String = strs(2)
+                    blah2 = portNr
+                    objRoot.Properties("ServerBindings").Value = blah1 + ":" + blah2 + ":" + blah3
+                Else
+                    MsgBox("is else")
+                End If
+                ' Nothing is written to the metabase until this runs, and it runs even when the else
+                ' branch was taken. The method returns True whenever no exception is thrown.
+                objRoot.CommitChanges()
+            End Using
             Return True
         End Function
     End Class

@@ -33,9 +33,11 @@ Namespace System.DirectoryServices
 
     ''' <summary>
     ''' One metabase key. Entries reached from one another (Children, CopyTo) share one loaded copy
-    ''' of the metabase; CommitChanges writes that copy back to the file.
+    ''' of the metabase; CommitChanges writes that copy back to the file. Like the real one it is a Component, so
+    ''' callers can dispose of it; it holds no handle.
     ''' </summary>
     Public Class DirectoryEntry
+        Inherits ComponentModel.Component
         Private _path As String
         Friend element As XmlElement
 
