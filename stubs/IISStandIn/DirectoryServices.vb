@@ -33,8 +33,8 @@ Namespace System.DirectoryServices
 
     ''' <summary>
     ''' One metabase key. Entries reached from one another (Children, CopyTo) share one loaded copy
-    ''' of the metabase; CommitChanges writes that copy back to the file. Like the real one it is a Component, so
-    ''' callers can dispose of it; it holds no handle.
+    ''' of the metabase; CommitChanges writes that copy back to the file. Like the real one it is a
+    ''' Component, so callers can dispose of it; it holds no handle.
     ''' </summary>
     Public Class DirectoryEntry
         Inherits ComponentModel.Component
