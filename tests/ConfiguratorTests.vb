@@ -171,6 +171,7 @@ Public Class ConfiguratorTests
     <Fact>
     Public Sub Save_SecuresTheCheckedPagesAndWritesTheSettings()
         writeRules("<RULEITEM type=""Replace"" Enabled=""True""><FIND>select</FIND><REPLACE_WITH>choose</REPLACE_WITH></RULEITEM><RULEITEM type=""Ban Value"" Enabled=""False""><BAN>drop</BAN></RULEITEM>")
+        File.WriteAllText(Path.Combine(root, "global.asa"), pageText("global.asa"), Text.Encoding.Unicode)
         start()
         row("default.asp").Checked = True
         Dim status As dlg_status = save()
@@ -179,6 +180,7 @@ Public Class ConfiguratorTests
         Dim globalAsa As String = pageText("global.asa")
         Assert.Contains("Application(""keys_toReplace"")=Array(""select"")", globalAsa)
         Assert.Contains("' Application(""bannedKeys"")", globalAsa)
+        Assert.Equal(Text.Encoding.Unicode.GetPreamble(), File.ReadAllBytes(Path.Combine(root, "global.asa")).Take(2))
         Assert.StartsWith("<%@ LANGUAGE=""VBSCRIPT"" %>" & vbCrLf & includeLine & vbCrLf & "<!-- #include file=", pageText("default.asp"))
         Assert.Equal("Secured", statusOf(status, "default.asp").SubItems(1).Text)
         Assert.Equal("Already secured", statusOf(status, "other.asp").SubItems(1).Text)

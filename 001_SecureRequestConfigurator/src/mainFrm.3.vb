@@ -190,11 +190,11 @@ Partial Public Class mainFrm
         Dim orgFileEncoding As System.Text.Encoding
 
         Dim sReader As StreamReader
-        sReader = File.OpenText(filePath)
-        ' The encoding found while reading is reused for writing, so global.asa keeps its original
-        ' encoding.
-        orgFileEncoding = sReader.CurrentEncoding
+        sReader = New StreamReader(filePath, System.Text.Encoding.Default, True)
         existingAsa = sReader.ReadToEnd
+        ' The encoding found while reading (a byte order mark's, else the system's ANSI code page)
+        ' is reused for writing, so global.asa keeps its original encoding.
+        orgFileEncoding = sReader.CurrentEncoding
         sReader.Close() : sReader = Nothing
 
         ' Settings go into one of three places, tried in order: between existing markers, then
