@@ -67,8 +67,9 @@ Partial Public Class mainFrm
                             report(filePath, "Already secured", resultStatus.noActionRequired)
                         Else
                             ' The protection goes first, after a leading <%@ ... %> directive and its
-                            ' line break if the page has one.
-                            Dim currFile As String = File.ReadAllText(filePath)
+                            ' line break if the page has one. The page is read in the encoding that
+                            ' insertTag writes.
+                            Dim currFile As String = File.ReadAllText(filePath, System.Text.Encoding.Default)
                             Dim startIndex As Integer = 0
                             If currFile.StartsWith("<%@") Then
                                 startIndex = currFile.IndexOf("%>") + 2
