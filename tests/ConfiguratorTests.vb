@@ -170,7 +170,7 @@ Public Class ConfiguratorTests
 
     <Fact>
     Public Sub Save_SecuresTheCheckedPagesAndWritesTheSettings()
-        writeRules("<RULEITEM type=""Replace"" Enabled=""True""><FIND>select</FIND><REPLACE_WITH>choose</REPLACE_WITH></RULEITEM><RULEITEM type=""Ban Value"" Enabled=""False""><BAN>drop</BAN></RULEITEM>")
+        writeRules("<RULEITEM type=""Replace"" Enabled=""True""><FIND>select</FIND><REPLACE_WITH>choose</REPLACE_WITH></RULEITEM><RULEITEM type=""Ban Value"" Enabled=""False""><BAN>drop</BAN></RULEITEM><RULEITEM type=""Ban Value"" Enabled=""True""><BAN></BAN></RULEITEM>")
         File.WriteAllText(Path.Combine(root, "global.asa"), pageText("global.asa"), Text.Encoding.Unicode)
         start()
         row("default.asp").Checked = True

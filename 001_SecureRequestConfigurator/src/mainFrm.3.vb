@@ -36,10 +36,11 @@ Partial Public Class mainFrm
         '// OVERIDE KEYS
         line_keys_toReplace = "Application(""keys_toReplace"")=Array("""
         line_keys_ReplaceWith = "Application(""keys_ReplaceWith"")=Array("""
-        ' Only rules whose Enabled attribute is exactly 'True' are exported.
-        Dim ReplaceOverides As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Replace' and @Enabled='True']")
+        ' Only rules whose Enabled attribute is exactly 'True', and whose values are not empty, are
+        ' exported.
+        Dim ReplaceOverides As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Replace' and @Enabled='True' and FIND!='' and REPLACE_WITH!='']")
         If ReplaceOverides.Count = 0 Then
-            ' With no enabled rules the line is emitted as a VBScript comment, so the truncation
+            ' With no such rules the line is emitted as a VBScript comment, so the truncation
             ' below cannot produce live code.
             line_keys_toReplace = "' " & line_keys_toReplace
             line_keys_ReplaceWith = "' " & line_keys_ReplaceWith
@@ -59,7 +60,7 @@ Partial Public Class mainFrm
 
         '// BAN VALUE
         line_bannedKeys = "Application(""bannedKeys"")=Array("""
-        Dim BanValues As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Ban Value' and @Enabled='True']")
+        Dim BanValues As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Ban Value' and @Enabled='True' and BAN!='']")
         If BanValues.Count = 0 Then
             line_bannedKeys = "' " & line_bannedKeys
         Else
@@ -74,7 +75,7 @@ Partial Public Class mainFrm
 
         '// BAN PATTERN
         line_bannedPatterns = "Application(""bannedPatterns"")=Array("""
-        Dim BanPatterns As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Ban Pattern' and @Enabled='True']")
+        Dim BanPatterns As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Ban Pattern' and @Enabled='True' and PATTERN!='']")
         If BanPatterns.Count = 0 Then
             line_bannedPatterns = "' " & line_bannedPatterns
         Else
@@ -88,7 +89,7 @@ Partial Public Class mainFrm
 
         '// DISTORT KEYS
         line_keysToDistort = "Application(""keysToDistort"")=Array("""
-        Dim DistortRules As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Distort Word' and @Enabled='True']")
+        Dim DistortRules As XmlNodeList = _currDefinition.SelectNodes("//RULEITEM[@type='Distort Word' and @Enabled='True' and DISTORT!='']")
         If DistortRules.Count = 0 Then
             line_keysToDistort = "' " & line_keysToDistort
         Else
