@@ -283,10 +283,10 @@ Partial Public Class mainFrm
                 Dim p3 As ListViewItem.ListViewSubItem
 
                 ' A file counts as an include file when any INCLUDES node anywhere references its
-                ' path.
-                If _currFileXml.SelectNodes("//INCLUDES[@path='" & FilePath & "']").Count > 0 Then
+                ' path. Paths are quoted with " in XPath: a path can hold an apostrophe, never a ".
+                If _currFileXml.SelectNodes("//INCLUDES[@path=""" & FilePath & """]").Count > 0 Then
                     '//File is an includefile:
-                    If Fel.SelectNodes("./INCLUDES[@path='" & _currRootPath.ToLower & "\securerequest.inc']" & " | ./CODE_SECURE").Count >= 1 Then
+                    If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE").Count >= 1 Then
                         p3 = p.SubItems.Add("True! (WARNING: Secured includefiles might cause errors!)")
                         p.Checked = True
                         p.ForeColor = Drawing.Color.Red
@@ -295,12 +295,12 @@ Partial Public Class mainFrm
                         p.Font = New Drawing.Font(p3.Font, FontStyle.Italic)
                     End If
                 Else
-                    Dim headerNodes As XmlNodeList = Fel.SelectNodes(".//INCLUDES[@path='" & _currRootPath.ToLower & "\securerequest.inc']" & " | .//CODE_SECURE")
+                    Dim headerNodes As XmlNodeList = Fel.SelectNodes(".//INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | .//CODE_SECURE")
                     ' Exactly one protection source is expected. It counts as direct only when it
                     ' sits on the file itself; otherwise the file is left unchecked.
                     If headerNodes.Count = 1 Then
                         '//File is the source
-                        If Fel.SelectNodes("./INCLUDES[@path='" & _currRootPath.ToLower & "\securerequest.inc']" & " | ./CODE_SECURE").Count = 1 Then
+                        If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE").Count = 1 Then
                             p.SubItems.Add("True")
                             p.Checked = True
                         Else
@@ -312,7 +312,7 @@ Partial Public Class mainFrm
                     ElseIf headerNodes.Count > 1 Then
                         Dim p2 As ListViewItem.ListViewSubItem = p.SubItems.Add("ERROR! Multiple instances!")
                         p.ForeColor = Drawing.Color.Red
-                        If Fel.SelectNodes("./INCLUDES[@path='" & _currRootPath.ToLower & "\securerequest.inc']" & " | ./CODE_SECURE") IsNot Nothing Then
+                        If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE") IsNot Nothing Then
                             p.Checked = True
                         Else
                             p.Checked = False
@@ -652,7 +652,7 @@ Partial Public Class mainFrm
         dia.webrootStr = _currRootPath
         If LV_aspFiles.SelectedItems.Count > 0 Then
             Dim currItem As ListViewItem = LV_aspFiles.SelectedItems(0)
-            dia.loadFileInfo(currItem.Tag, _currFileXml.SelectSingleNode("//FILE[@path='" & currItem.Tag & "']"))
+            dia.loadFileInfo(currItem.Tag, _currFileXml.SelectSingleNode("//FILE[@path=""" & currItem.Tag & """]"))
             dia.Show()
         End If
     End Sub
