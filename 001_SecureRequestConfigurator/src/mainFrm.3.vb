@@ -312,7 +312,7 @@ Partial Public Class mainFrm
                     ElseIf headerNodes.Count > 1 Then
                         Dim p2 As ListViewItem.ListViewSubItem = p.SubItems.Add("ERROR! Multiple instances!")
                         p.ForeColor = Drawing.Color.Red
-                        If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE") IsNot Nothing Then
+                        If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE").Count > 0 Then
                             p.Checked = True
                         Else
                             p.Checked = False
