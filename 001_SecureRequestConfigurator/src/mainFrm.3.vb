@@ -214,13 +214,13 @@ Partial Public Class mainFrm
             If s_startPoint > 0 Then
                 'Inject into OnStart:
                 s_startPoint = existingAsa.IndexOf(vbCrLf, s_startPoint)
-                existingAsa = existingAsa.Substring(0, s_startPoint + 1) & vbCrLf & SettingsCode & vbCrLf & existingAsa.Substring(s_startPoint + 1)
+                existingAsa = existingAsa.Substring(0, s_startPoint + 2) & vbCrLf & SettingsCode & vbCrLf & existingAsa.Substring(s_startPoint + 2)
             Else
                 'inject into <SCRIPT:
                 s_startPoint = existingAsa.IndexOf("<SCRIPT", StringComparison.OrdinalIgnoreCase)
-                s_startPoint = existingAsa.IndexOf(vbCrLf, s_startPoint)
+                If s_startPoint >= 0 Then s_startPoint = existingAsa.IndexOf(vbCrLf, s_startPoint)
                 If s_startPoint > 0 Then
-                    existingAsa = existingAsa.Substring(0, s_startPoint + 1) & vbCrLf & "Sub Application_OnStart" & vbCrLf & SettingsCode & vbCrLf & "End Sub" & vbCrLf & existingAsa.Substring(s_startPoint + 1)
+                    existingAsa = existingAsa.Substring(0, s_startPoint + 2) & vbCrLf & "Sub Application_OnStart" & vbCrLf & SettingsCode & vbCrLf & "End Sub" & vbCrLf & existingAsa.Substring(s_startPoint + 2)
                 End If
             End If
         End If
