@@ -55,9 +55,9 @@ Public Class dlg_status
 
             If status = mainFrm.workerClass.resultStatus.Fail Then
                 LV_status.Items(PB_files.Value).ImageIndex = 2
-                LV_status.Font = New Drawing.Font(LV_status.Font, FontStyle.Bold)
+                LV_status.Items(PB_files.Value).Font = New Drawing.Font(LV_status.Items(PB_files.Value).Font, FontStyle.Bold)
             ElseIf status = mainFrm.workerClass.resultStatus.noActionRequired Then
-                LV_status.Font = New Drawing.Font(LV_status.Font, FontStyle.Italic)
+                LV_status.Items(PB_files.Value).Font = New Drawing.Font(LV_status.Items(PB_files.Value).Font, FontStyle.Italic)
                 LV_status.Items(PB_files.Value).ImageIndex = -1
             Else
                 LV_status.Items(PB_files.Value).ImageIndex = 1
