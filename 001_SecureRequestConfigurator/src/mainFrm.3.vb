@@ -636,6 +636,11 @@ Partial Public Class mainFrm
 
         AddHandler _worker.fileStatus, AddressOf statusdlg.on_fileStatus
         AddHandler _worker.Work_Complete, AddressOf statusdlg.on_workComplete
+        ' A closed dialog stops listening, so the reused worker reports to the open one only.
+        AddHandler statusdlg.FormClosed, Sub()
+                                             RemoveHandler _worker.fileStatus, AddressOf statusdlg.on_fileStatus
+                                             RemoveHandler _worker.Work_Complete, AddressOf statusdlg.on_workComplete
+                                         End Sub
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

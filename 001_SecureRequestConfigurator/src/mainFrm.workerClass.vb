@@ -21,8 +21,7 @@ Partial Public Class mainFrm
         ''' </summary>
         Public Event fileStatus(ByVal filename As String, ByVal msg As String, ByVal status As resultStatus)
         ''' <summary>
-        ''' Raised on the UI thread too: the handlers of status dialogs closed after an earlier save
-        ''' are still attached, and only there can they run without a window handle.
+        ''' Raised on the UI thread too, once the save is done.
         ''' </summary>
         Public Event Work_Complete()
 
