@@ -286,7 +286,7 @@ Partial Public Class mainFrm
                 ' path. Paths are quoted with " in XPath: a path can hold an apostrophe, never a ".
                 If _currFileXml.SelectNodes("//INCLUDES[@path=""" & FilePath & """]").Count > 0 Then
                     '//File is an includefile:
-                    If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE").Count >= 1 Then
+                    If findOwnProtection(Fel, _currRootPath).Count >= 1 Then
                         p3 = p.SubItems.Add("True! (WARNING: Secured includefiles might cause errors!)")
                         p.Checked = True
                         p.ForeColor = Drawing.Color.Red
@@ -300,7 +300,7 @@ Partial Public Class mainFrm
                     ' sits on the file itself; otherwise the file is left unchecked.
                     If headerNodes.Count = 1 Then
                         '//File is the source
-                        If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE").Count = 1 Then
+                        If findOwnProtection(Fel, _currRootPath).Count = 1 Then
                             p.SubItems.Add("True")
                             p.Checked = True
                         Else
@@ -312,7 +312,7 @@ Partial Public Class mainFrm
                     ElseIf headerNodes.Count > 1 Then
                         Dim p2 As ListViewItem.ListViewSubItem = p.SubItems.Add("ERROR! Multiple instances!")
                         p.ForeColor = Drawing.Color.Red
-                        If Fel.SelectNodes("./INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | ./CODE_SECURE").Count > 0 Then
+                        If findOwnProtection(Fel, _currRootPath).Count > 0 Then
                             p.Checked = True
                         Else
                             p.Checked = False
@@ -327,6 +327,13 @@ Partial Public Class mainFrm
             Next
         End If
     End Sub
+    ''' <summary>
+    ''' The protection that sits on the scanned file itself: its include of the root's
+    ''' SecureRequest.inc, or the code on the page.
+    ''' </summary>
+    Private Function findOwnProtection(ByVal fileNode As XmlElement, ByVal rootPath As String) As XmlNodeList
+        Return fileNode.SelectNodes("./INCLUDES[@path=""" & rootPath.ToLower & "\securerequest.inc""] | ./CODE_SECURE")
+    End Function
     Private Const secureIncludeLine As String = "<!-- #include virtual =""/SecureRequest.inc"" -->"
     Private Function checkIfFileHasHeader(ByVal filePath As String) As Boolean
         Dim expectedStr As String = secureIncludeLine

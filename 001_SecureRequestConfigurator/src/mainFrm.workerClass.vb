@@ -62,7 +62,7 @@ Partial Public Class mainFrm
                     Try
                         If Not checkedFiles.Contains(filePath) Then
                             report(filePath, "Not selected", resultStatus.noActionRequired)
-                        ElseIf fileNode.SelectNodes("./INCLUDES[@path=""" & rootPath.ToLower & "\securerequest.inc""] | ./CODE_SECURE").Count > 0 Then
+                        ElseIf _form.findOwnProtection(fileNode, rootPath).Count > 0 Then
                             report(filePath, "Already secured", resultStatus.noActionRequired)
                         Else
                             ' The protection goes first, after a leading <%@ ... %> directive and its
