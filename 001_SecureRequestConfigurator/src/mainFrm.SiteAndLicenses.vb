@@ -271,59 +271,59 @@ Partial Public Class mainFrm
             _currFileXml.LoadXml(fileXml)
 
             fileNodes = _currFileXml.SelectNodes("//FILE")
-            For Each Fel As XmlElement In fileNodes
+            For Each fileElement As XmlElement In fileNodes
 
-                Dim p As ListViewItem
+                Dim fileItem As ListViewItem
                 ' The row shows the path relative to the root, while Tag keeps the full path that
                 ' the context-menu handlers use.
-                p = New ListViewItem(Fel.Attributes("path").Value.Remove(0, rootPath.Length))
-                p.Tag = Fel.Attributes("path").Value
+                fileItem = New ListViewItem(fileElement.Attributes("path").Value.Remove(0, rootPath.Length))
+                fileItem.Tag = fileElement.Attributes("path").Value
 
-                Dim FilePath As String = Fel.Attributes("path").Value
-                Dim p3 As ListViewItem.ListViewSubItem
+                Dim FilePath As String = fileElement.Attributes("path").Value
+                Dim statusItem As ListViewItem.ListViewSubItem
 
                 ' A file counts as an include file when any INCLUDES node anywhere references its
                 ' path. Paths are quoted with " in XPath: a path can hold an apostrophe, never a ".
                 If _currFileXml.SelectNodes("//INCLUDES[@path=""" & FilePath & """]").Count > 0 Then
                     '//File is an includefile:
-                    If findOwnProtection(Fel, _currRootPath).Count >= 1 Then
-                        p3 = p.SubItems.Add("True! (WARNING: Secured includefiles might cause errors!)")
-                        p.Checked = True
-                        p.ForeColor = Drawing.Color.Red
+                    If findOwnProtection(fileElement, _currRootPath).Count >= 1 Then
+                        statusItem = fileItem.SubItems.Add("True! (WARNING: Secured includefiles might cause errors!)")
+                        fileItem.Checked = True
+                        fileItem.ForeColor = Drawing.Color.Red
                     Else
-                        p3 = p.SubItems.Add("N/A (This file is an include file)")
-                        p.Font = New Drawing.Font(p3.Font, FontStyle.Italic)
+                        statusItem = fileItem.SubItems.Add("N/A (This file is an include file)")
+                        fileItem.Font = New Drawing.Font(statusItem.Font, FontStyle.Italic)
                     End If
                 Else
-                    Dim headerNodes As XmlNodeList = Fel.SelectNodes(".//INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | .//CODE_SECURE")
+                    Dim headerNodes As XmlNodeList = fileElement.SelectNodes(".//INCLUDES[@path=""" & _currRootPath.ToLower & "\securerequest.inc""]" & " | .//CODE_SECURE")
                     ' Exactly one protection source is expected. It counts as direct only when it
                     ' sits on the file itself; otherwise the file is left unchecked.
                     If headerNodes.Count = 1 Then
                         '//File is the source
-                        If findOwnProtection(Fel, _currRootPath).Count = 1 Then
-                            p.SubItems.Add("True")
-                            p.Checked = True
+                        If findOwnProtection(fileElement, _currRootPath).Count = 1 Then
+                            fileItem.SubItems.Add("True")
+                            fileItem.Checked = True
                         Else
-                            p.SubItems.Add("True (by other includefile - might cause errors)")
-                            p.ForeColor = Drawing.Color.Red
-                            p.Font = New Drawing.Font(p.Font, FontStyle.Italic)
-                            p.Checked = False
+                            fileItem.SubItems.Add("True (by other includefile - might cause errors)")
+                            fileItem.ForeColor = Drawing.Color.Red
+                            fileItem.Font = New Drawing.Font(fileItem.Font, FontStyle.Italic)
+                            fileItem.Checked = False
                         End If
                     ElseIf headerNodes.Count > 1 Then
-                        Dim p2 As ListViewItem.ListViewSubItem = p.SubItems.Add("ERROR! Multiple instances!")
-                        p.ForeColor = Drawing.Color.Red
-                        If findOwnProtection(Fel, _currRootPath).Count > 0 Then
-                            p.Checked = True
+                        fileItem.SubItems.Add("ERROR! Multiple instances!")
+                        fileItem.ForeColor = Drawing.Color.Red
+                        If findOwnProtection(fileElement, _currRootPath).Count > 0 Then
+                            fileItem.Checked = True
                         Else
-                            p.Checked = False
+                            fileItem.Checked = False
                         End If
                     Else 'count < 1 (file is unsecured)
-                        p3 = p.SubItems.Add("False")
-                        p.Font = New Drawing.Font(p3.Font, FontStyle.Bold)
-                        p.Checked = False
+                        statusItem = fileItem.SubItems.Add("False")
+                        fileItem.Font = New Drawing.Font(statusItem.Font, FontStyle.Bold)
+                        fileItem.Checked = False
                     End If
                 End If
-                Me.LV_aspFiles.Items.Add(p)
+                Me.LV_aspFiles.Items.Add(fileItem)
             Next
         End If
     End Sub
@@ -336,7 +336,6 @@ Partial Public Class mainFrm
     End Function
     Private Const secureIncludeLine As String = "<!-- #include virtual =""/SecureRequest.inc"" -->"
     Private Function checkIfFileHasHeader(ByVal filePath As String) As Boolean
-        Dim expectedStr As String = secureIncludeLine
         Dim existingFile As String = String.Empty
         Dim sReader As StreamReader
         sReader = File.OpenText(filePath)
@@ -345,7 +344,7 @@ Partial Public Class mainFrm
 
         ' CompareMethod.Text makes the match case-insensitive, but spacing and quoting must match
         ' exactly.
-        If InStr(existingFile, expectedStr, CompareMethod.Text) > 0 Then
+        If InStr(existingFile, secureIncludeLine, CompareMethod.Text) > 0 Then
             Return True
         End If
         Return False
@@ -356,7 +355,6 @@ Partial Public Class mainFrm
         If dia_openGlobalAsa.ShowDialog = DialogResult.OK Then
             injectCodeIntoGlobalAsa(dia_openGlobalAsa.FileName)
         End If
-        Dim test As String = genereateAspCode()
     End Sub
     Private Sub insertTag(ByRef currFile, ByVal tag, ByVal startIndex, ByVal filePath)
         currFile = currFile.Substring(0, startIndex) & tag & currFile.Substring(startIndex)
@@ -386,7 +384,7 @@ Partial Public Class mainFrm
         End If
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_webroot.TextChanged
+    Private Sub txt_webroot_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_webroot.TextChanged
         rootPathChanged()
     End Sub
     Private Sub rootPathChanged()
@@ -471,7 +469,7 @@ Partial Public Class mainFrm
         CType(sender, TextBox).SelectAll()
     End Sub
 
-    Private Sub txt_domain_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_key3.KeyDown, txt_key2.KeyDown
+    Private Sub txt_key2_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_key3.KeyDown, txt_key2.KeyDown
         Dim sentTxt As TextBox = CType(sender, TextBox), prevText As TextBox = Nothing
         ' Backspace at the start of a box jumps to the end of the previous one. Only the second
         ' and third boxes are handled, so prevText is always set here.
