@@ -14,12 +14,12 @@ Public Class IISSetup
 
         Public ReadOnly Property url() As String
             Get
-                Dim tcpPort, tcpHost, templength As String
+                Dim tcpPort, tcpHost, hostHeader As String
                 Dim siteUrl As String = "http://"
                 Using objRoot As DirectoryEntry = New DirectoryEntry(Me.ADSIPath)
                     Dim serverBindings As PropertyValueCollection = objRoot.Properties("ServerBindings")
                     If TypeOf serverBindings.Value Is Array Then
-                        templength = String.Empty
+                        hostHeader = String.Empty
                         tcpHost = String.Empty
                         tcpPort = String.Empty
                         Dim list() As Object = serverBindings.Value
@@ -27,26 +27,26 @@ Public Class IISSetup
                             Dim strs() As String = list(i).Split(":")
                             tcpHost = strs(0)
                             tcpPort = strs(1)
-                            templength = strs(2)
-                            If (templength <> String.Empty) Then
+                            hostHeader = strs(2)
+                            If (hostHeader <> String.Empty) Then
                                 Exit For
                             End If
                         Next
-                        If (templength = String.Empty) Then
-                            templength = "localhost"
+                        If (hostHeader = String.Empty) Then
+                            hostHeader = "localhost"
                         End If
 
-                        siteUrl += templength + ":" + tcpPort
+                        siteUrl += hostHeader + ":" + tcpPort
                     ElseIf TypeOf serverBindings.Value Is String Then
                         Dim strs() As String = serverBindings.Value.Split(":")
-                        Dim blah1 As String = strs(0)
-                        Dim blah2 As String = strs(1)
-                        Dim blah3 As String = strs(2)
-                        If (blah3 = String.Empty) Then
-                            blah3 = "localhost"
+                        tcpHost = strs(0)
+                        tcpPort = strs(1)
+                        hostHeader = strs(2)
+                        If (hostHeader = String.Empty) Then
+                            hostHeader = "localhost"
                         End If
                         ' Unlike the array case, this result ends with "/".
-                        siteUrl += blah3 + ":" + blah2 + "/"
+                        siteUrl += hostHeader + ":" + tcpPort + "/"
                     End If
                 End Using
                 Return siteUrl
@@ -167,27 +167,27 @@ Public Class IISSetup
             Using objRoot As DirectoryEntry = New DirectoryEntry(Me.ADSIPath)
 
                 Dim serverBindings As PropertyValueCollection = objRoot.Properties("ServerBindings")
-                Dim tcpPort, tcpHost, templength As String
+                Dim tcpPort, tcpHost, hostHeader As String
                 If TypeOf serverBindings.Value Is Array Then
                     Dim list() As Object = serverBindings.Value
                     For i As Integer = 0 To UBound(list)
                         Dim strs() As String = list(i).Split(":")
                         tcpHost = strs(0)
                         tcpPort = strs(1)
-                        templength = strs(2)
+                        hostHeader = strs(2)
                         tcpPort = portNr
                         ' Every binding gets the new port and keeps its IP and host header, so
                         ' ":80:site" with "8080" becomes ":8080:site". portNr is not validated.
-                        list(i) = tcpHost + ":" + tcpPort + ":" + templength
+                        list(i) = tcpHost + ":" + tcpPort + ":" + hostHeader
                     Next
                     objRoot.Properties("ServerBindings").Value = list
                 ElseIf TypeOf serverBindings.Value Is String Then
                     Dim strs() As String = serverBindings.Value.Split(":")
-                    Dim blah1 As String = strs(0)
-                    Dim blah2 As String = strs(1)
-                    Dim blah3 As String = strs(2)
-                    blah2 = portNr
-                    objRoot.Properties("ServerBindings").Value = blah1 + ":" + blah2 + ":" + blah3
+                    tcpHost = strs(0)
+                    tcpPort = strs(1)
+                    hostHeader = strs(2)
+                    tcpPort = portNr
+                    objRoot.Properties("ServerBindings").Value = tcpHost + ":" + tcpPort + ":" + hostHeader
                 Else
                     MsgBox("is else")
                 End If
@@ -277,7 +277,6 @@ Public Class IISSetup
 
     Private Sub reloadWebsites()
         Dim root As DirectoryEntry = New DirectoryEntry("IIS://localhost/W3SVC")
-        Dim children As DirectoryEntries = root.Children
         ' Only IIsWebServer entries with a ROOT child are listed. An error on one site is shown,
         ' and the loop continues with the next.
         For Each item As DirectoryEntry In root.Children
