@@ -131,7 +131,7 @@ Public Class mainForm
             nextPage()
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub mainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The installed module is checked and offered an update before any wizard page
             ' appears. A failing check or update is shown, and the wizard still opens.
@@ -185,7 +185,7 @@ Public Class mainForm
     Public Sub setSecuredSite(ByVal securedWebsite As IISSetup.WebsiteItem)
         Me.securedWebsite = securedWebsite
     End Sub
-    Public Delegate Sub Next_ClickDelegate()
+    Public Delegate Sub nextPageDelegate()
     ''' <summary>
     ''' currentStep names the page being left, not the one shown. Each branch checks that page's
     ''' input, shows the next page, and the shared code below adds 1. For example, leaving
@@ -197,7 +197,7 @@ Public Class mainForm
             ' thread. It re-enters itself on the UI thread before touching any control.
             If pnl_page.InvokeRequired Then
                 ' It's on a different thread, so use Invoke.
-                Dim d As New Next_ClickDelegate(AddressOf nextPage)
+                Dim d As New nextPageDelegate(AddressOf nextPage)
                 Invoke(d, New Object() {})
                 Exit Sub
             End If

@@ -1,10 +1,10 @@
 Public Class page_makeTheSwitch
     Public securedWebsite As IISSetup.WebsiteItem = Nothing
     Public orginalWebsite As IISSetup.WebsiteItem = Nothing
-    Public currentWebsitesAs As List(Of IISSetup.WebsiteItem)
+    Public currentWebsites As List(Of IISSetup.WebsiteItem)
 
     ''' <summary>
-    ''' Items follow currentWebsitesAs order, so a list index indexes that list. The flag stops the
+    ''' Items follow currentWebsites order, so a list index indexes that list. The flag stops the
     ''' ItemCheck handler during filling.
     ''' </summary>
     Sub reloadList()
@@ -16,10 +16,8 @@ Public Class page_makeTheSwitch
             CHB_1.Tag = "1"
             CHB_2.Tag = "2"
 
-            currentWebsitesAs = New List(Of IISSetup.WebsiteItem)
-            currentWebsitesAs = ISS.getWebsites
-            Dim i As Integer = 0
-            For Each s As IISSetup.WebsiteItem In currentWebsitesAs
+            currentWebsites = ISS.getWebsites
+            For Each s As IISSetup.WebsiteItem In currentWebsites
                 If orginalWebsite IsNot Nothing Then
                     ' Matched by reference, not by name.
                     If orginalWebsite Is s Then
@@ -77,7 +75,7 @@ Public Class page_makeTheSwitch
     ''' ItemCheck fires before the new state applies, so clearing all items leaves only the clicked
     ''' one checked.
     ''' </summary>
-    Private Sub CLB_sites_SelectedIndexChanged(sender As Object, e As ItemCheckEventArgs) Handles CHB_1.ItemCheck, CHB_2.ItemCheck
+    Private Sub CHB_1_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles CHB_1.ItemCheck, CHB_2.ItemCheck
 
         Dim c As CheckedListBox = sender
 
@@ -89,20 +87,19 @@ Public Class page_makeTheSwitch
         If c.CheckedItems.Count > 0 Then
             dontTriggerItemCheck = True
 
-            For i As Integer = 0 To c.Items.Count - 1 Step 1
+            For i As Integer = 0 To c.Items.Count - 1
                 c.SetItemChecked(i, False)
             Next
 
             dontTriggerItemCheck = False
         End If
 
-        ' 1 is CheckState.Checked; unchecking keeps the stored site.
-        If e.NewValue = 1 Then
-            Dim NewSelect = e.Index
+        ' Unchecking keeps the stored site.
+        If e.NewValue = CheckState.Checked Then
             If c Is CHB_1 Then
-                orginalWebsite = currentWebsitesAs(NewSelect)
+                orginalWebsite = currentWebsites(e.Index)
             Else
-                securedWebsite = currentWebsitesAs(NewSelect)
+                securedWebsite = currentWebsites(e.Index)
             End If
         End If
 

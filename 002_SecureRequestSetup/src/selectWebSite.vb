@@ -25,7 +25,7 @@ Public Class selectWebsite
 
     End Sub
 
-    Private Sub Dialog1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub selectWebsite_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim webSetup As New IISSetup()
         Try
             Dim items As System.Collections.Generic.List(Of IISSetup.WebsiteItem) = webSetup.getWebsites
